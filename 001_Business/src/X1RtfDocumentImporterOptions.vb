@@ -1,0 +1,17 @@
+Public Class X1RtfDocumentImporterOptions
+    Inherits DevExpress.XtraRichEdit.Import.RtfDocumentImporterOptions
+
+    ''' <summary>
+    ''' Ties these options to the custom format so they pair with the importer.
+    ''' </summary>
+    Protected Overrides ReadOnly Property Format() As DevExpress.XtraRichEdit.DocumentFormat
+        Get
+            Return X1RtfDocumentFormat.Id
+        End Get
+    End Property
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+End Class
