@@ -67,6 +67,23 @@ Partial Public Class Editor
 
     Private Sub PrintMenuButtonItem_ItemClick(sender As Object, e As ItemClickEventArgs) Handles PrintMenuButtonItem.ItemClick
         Me.RichEditControl1.ShowPrintDialog()
+        ' With the profile's PDF output on, every print also writes the PDF.
+        If Config.CurrentProfile.OutputPDF Then
+            Me.RichEditControl1.ExportToPdf(Config.CurrentProfile.GetOutputPDFFilePath(RichEditControl1.Options.DocumentSaveOptions.CurrentFileName))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' With the caret in a merge field's code, the right-click menu offers the field formats.
+    ''' </summary>
+    Private Sub RichEditControl1_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles RichEditControl1.PopupMenuShowing
+        Dim Doc As Document = RichEditControl1.Document
+        For Each f As Field In Doc.Fields
+            If f.CodeRange.Contains(Doc.CaretPosition) Then
+                e.Menu.Items.Add(New CustomContextMenuItem(Doc, FormatTypes.Date1.Caption, FormatTypes.Date1, f.CodeRange))
+                e.Menu.Items.Add(New CustomContextMenuItem(Doc, FormatTypes.Currency1.Caption, FormatTypes.Currency1, f.CodeRange))
+            End If
+        Next
     End Sub
 
     Private Sub RichEditControl1_SelectionChanged(sender As Object, e As EventArgs) Handles RichEditControl1.SelectionChanged

@@ -207,6 +207,11 @@ Partial Public Class Editor
 
 #Region "General Form Functions"
 
+    Private Sub Editor_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Dim Updater As New BackgroundUpdater
+        Updater.Run()
+    End Sub
+
     Private Sub ExpertRichEditControl_DocumentLoaded(sender As Object, e As EventArgs) Handles RichEditControl1.DocumentLoaded
         ' Publish needs a file name because PublishFilePath is built from CurrentFileName, so a
         ' new, unnamed document keeps it disabled.
@@ -239,7 +244,7 @@ Partial Public Class Editor
 
                 If SelectedMergeFieldSource <> "" Then
 
-                    Dim mergeSet = Config.CurrentProfile.MergeFieldSources(Config.CurrentProfile.GetIndexOfMergeFieldSource(SelectedMergeFieldSource))
+                    Dim mergeSet = Config.CurrentProfile.MergeSources(Config.CurrentProfile.GetIndexOfMergeFieldSource(SelectedMergeFieldSource))
                     RichEditControl1.LoadDocument(Label.Tag, X1RtfDocumentFormat.Id)
                     StatusTextItem.Caption = String.Format("Form Letter Designer - Document Loaded, Using {0} as Merge Field Source", mergeSet.Name)
 
@@ -307,7 +312,7 @@ Partial Public Class Editor
     ''' <summary>
     ''' Handles call to Options form when Options button is clicked on toolstrip
     ''' </summary>
-    Private Sub OptionsItem1_ItemClick()
+    Private Sub OptionsItem1_ItemClick() Handles OptionsItem1.ItemClick, sbOptions.Click
 
         Using Form = New Options(Config)
 
@@ -324,7 +329,7 @@ Partial Public Class Editor
     ''' Handles the oldkey shortcut hidden behind Alt-F4 due to the new ribbon system
     ''' Asks user in the event that Alt-F4 is pressed to close the program
     ''' </summary>
-    Private Sub sbExit_ItemClick()
+    Private Sub sbExit_ItemClick() Handles sbExit.Click
         ApplicationMenu1.HidePopup()
         ' Only OK exits; Cancel returns to the document.
         If MessageBox.Show("Are you sure you want to quit?", "Quit?", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
@@ -352,7 +357,7 @@ Partial Public Class Editor
                 RichEditControl1.SaveDocument(RichEditControl1.Options.DocumentSaveOptions.CurrentFileName, X1RtfDocumentFormat.Id)
 
                 If SelectedMergeFieldSource <> "" Then
-                    Dim mergeSet = Config.CurrentProfile.MergeFieldSources(Config.CurrentProfile.GetIndexOfMergeFieldSource(SelectedMergeFieldSource))
+                    Dim mergeSet = Config.CurrentProfile.MergeSources(Config.CurrentProfile.GetIndexOfMergeFieldSource(SelectedMergeFieldSource))
                     StatusTextItem.Caption = String.Format("Form Letter Designer - Document Saved, Using {0} as Merge Field Source", mergeSet.Name)
                 Else
                     StatusTextItem.Caption = "Form Letter Designer - Document Saved"
@@ -558,7 +563,7 @@ Partial Public Class Editor
                     End Select
 
                     If SelectedMergeFieldSource <> "" Then
-                        Dim mergeSet = Config.CurrentProfile.MergeFieldSources(Config.CurrentProfile.GetIndexOfMergeFieldSource(SelectedMergeFieldSource))
+                        Dim mergeSet = Config.CurrentProfile.MergeSources(Config.CurrentProfile.GetIndexOfMergeFieldSource(SelectedMergeFieldSource))
                         StatusTextItem.Caption = String.Format("Form Letter Designer - Document Loaded, Using {0} as Merge Field Source", mergeSet.Name)
 
                     Else
@@ -572,7 +577,7 @@ Partial Public Class Editor
             Else
 
                 If SelectedMergeFieldSource <> "" Then
-                    Dim mergeSet = Config.CurrentProfile.MergeFieldSources(Config.CurrentProfile.GetIndexOfMergeFieldSource(SelectedMergeFieldSource))
+                    Dim mergeSet = Config.CurrentProfile.MergeSources(Config.CurrentProfile.GetIndexOfMergeFieldSource(SelectedMergeFieldSource))
                     StatusTextItem.Caption = String.Format("Form Letter Designer - Document Loaded, Using {0} as Merge Field Source", mergeSet.Name)
 
                 Else

@@ -1,0 +1,15 @@
+Public NotInheritable Class About
+
+    Private Sub About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        LabelVersion.Text = "Version " & My.Application.Info.Version.ToString
+
+    End Sub
+
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+
+        Me.Close()
+
+    End Sub
+
+End Class
