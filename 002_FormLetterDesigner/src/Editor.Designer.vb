@@ -79,6 +79,7 @@ Partial Class Editor
         Me.RichEditControl1 = New DevExpress.XtraRichEdit.RichEditControl()
         Me.RichEditBarController1 = New DevExpress.XtraRichEdit.UI.RichEditBarController()
         Me.RibbonStatusBar1 = New DevExpress.XtraBars.Ribbon.RibbonStatusBar()
+        CType(Me.RibbonControl1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pcAppMenuFileLabels, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.pccAppMenu.SuspendLayout()
         Me.pccBottom.SuspendLayout()
@@ -403,6 +404,7 @@ Partial Class Editor
         Me.Name = "Editor"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Form Letter Designer"
+        CType(Me.RibbonControl1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pcAppMenuFileLabels, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pccAppMenu.ResumeLayout(False)
         Me.pccBottom.ResumeLayout(False)

@@ -166,6 +166,7 @@ Namespace DevExpress.XtraBars.Ribbon
     ''' <summary>The ribbon as a menu bar: the application menu first, then one menu a visible page.</summary>
     Public Class RibbonControl
         Inherits MenuStrip
+        Implements ISupportInitialize
         Public Property ApplicationButtonDropDownControl As Object
         Public Property ApplicationButtonText As String = "File"
         Public Shadows ReadOnly Items As New List(Of BarItem)
@@ -173,8 +174,18 @@ Namespace DevExpress.XtraBars.Ribbon
         Public ReadOnly PageCategories As New List(Of RibbonPageCategory)
         Public Property StatusBar As RibbonStatusBar
 
-        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
-            MyBase.OnHandleCreated(e)
+        ''' <summary>Menus still open close with the bar; Mono fails painting a menu whose bar is gone.</summary>
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            For Each m As ToolStripMenuItem In MyBase.Items.OfType(Of ToolStripMenuItem)()
+                m.HideDropDown()
+            Next
+            MyBase.Dispose(disposing)
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
             Rebuild()
         End Sub
 

@@ -59,6 +59,7 @@ Namespace DevExpress.XtraRichEdit
         Private ReadOnly exporters As New Dictionary(Of DocumentFormat, IExporter(Of DocumentFormat, Boolean))
         Private ReadOnly model As Model.DocumentModel
         Private margins As New Margins(100, 100, 100, 100)
+        Private lastCaret As Integer = -1
         Public ReadOnly Property Document As Document
         Public ReadOnly Property Options As New RichEditControlOptions
         Public ReadOnly Property IsFloatingObjectSelected As Boolean = False
@@ -198,9 +199,25 @@ Namespace DevExpress.XtraRichEdit
             Return New Utils.Commands.Command(AddressOf ShowPageMarginsSetupForm)
         End Function
 
+        ''' <summary>Page setup for the margins, in inches; Mono's own page setup needs a printer.</summary>
         Private Sub ShowPageMarginsSetupForm()
-            Using dialog As New PageSetupDialog With {.PageSettings = New PageSettings With {.Margins = margins}, .AllowPaper = False, .AllowOrientation = False, .AllowPrinter = False}
-                If dialog.ShowDialog(FindForm()) = DialogResult.OK Then margins = dialog.PageSettings.Margins
+            Dim names() As String = {"Left", "Right", "Top", "Bottom"}
+            Dim values() As Integer = {margins.Left, margins.Right, margins.Top, margins.Bottom}
+            Dim boxes As New List(Of NumericUpDown)
+            Using form As New Form With {.Text = "Page Setup", .FormBorderStyle = FormBorderStyle.FixedDialog, .ClientSize = New Size(220, 160), .MinimizeBox = False, .MaximizeBox = False}
+                For i As Integer = 0 To 3
+                    form.Controls.Add(New Label With {.Text = names(i) & " (in):", .Location = New Point(10, 14 + i * 28), .AutoSize = True})
+                    boxes.Add(New NumericUpDown With {.DecimalPlaces = 2, .Increment = 0.1D, .Maximum = 5, .Value = values(i) / 100D, .Location = New Point(100, 10 + i * 28), .Width = 100})
+                Next
+                Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Location = New Point(40, 125)}
+                Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Location = New Point(125, 125)}
+                form.Controls.AddRange(boxes.ToArray())
+                form.Controls.AddRange({ok, cancel})
+                form.AcceptButton = ok
+                form.CancelButton = cancel
+                If form.ShowDialog(FindForm()) = DialogResult.OK Then
+                    margins = New Margins(CInt(boxes(0).Value * 100), CInt(boxes(1).Value * 100), CInt(boxes(2).Value * 100), CInt(boxes(3).Value * 100))
+                End If
             End Using
         End Sub
 
@@ -225,6 +242,22 @@ Namespace DevExpress.XtraRichEdit
                     e.DialogResult = form.ShowDialog(FindForm())
                 End Using
             End If
+        End Sub
+
+        ''' <summary>Mono's box tells no selection change of its own, so the caret is checked after each key and click.</summary>
+        Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
+            lastCaret = SelectionStart
+            MyBase.OnSelectionChanged(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyUp(ByVal e As KeyEventArgs)
+            MyBase.OnKeyUp(e)
+            If SelectionStart <> lastCaret Then OnSelectionChanged(EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            If SelectionStart <> lastCaret Then OnSelectionChanged(EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
