@@ -1,0 +1,64 @@
+Imports Business
+Imports Xunit
+
+''' <summary>The Options dialog as the Editor opens it, on the saved configuration.</summary>
+Public Class OptionsTests
+
+    Private Shared Sub Follow(ByVal link As LinkLabel)
+        Raise(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ProfileMadeInOptionsComesBackAfterARestart()
+        SaveProfiles(TestProfile("Main"))
+        Using o As New Options(LoadConfig())
+            o.Show()
+            Dim shown = WithDialogs(Sub()
+                                        o.cmbProfile.SelectedIndex = 0
+                                        o.txtProfileName.Text = "Letters"
+                                        o.txtServer.Text = "localhost"
+                                        o.txtDatabase.Text = "formletters"
+                                        o.cmbTrustedConnection.SelectedItem = "Yes"
+                                        Follow(o.btnNewMergeSource)
+                                        o.txtMergeName.Text = "Customer by id"
+                                        o.txtMergeSourceValue.Text = "Select_Customer"
+                                        o.cmbSourceType.SelectedItem = "Stored Procedure"
+                                        Follow(o.btnNewMergeSourceParameter)
+                                        o.txtParameterName.Text = "@Id"
+                                        o.txtParameterDefaultValue.Text = "2"
+                                        o.btnSave.PerformClick()
+                                    End Sub)
+            Assert.Empty(shown)
+        End Using
+
+        Dim config As ConfigurationOptions = LoadConfig()
+        Dim saved As Profile = config.DefaultProfile
+        Assert.Equal({"Main", "Letters"}, config.Profiles.Cast(Of Profile)().Select(Function(p) p.Name))
+        Assert.Equal("Letters", saved.Name)
+        Assert.Equal("Data Source=localhost;Initial Catalog=formletters;Integrated Security=True", saved.ConnectionString.ConnectionStringValue)
+        Dim source As MergeFieldSource = saved.MergeFieldSources.Cast(Of MergeFieldSource)().Single()
+        Assert.Equal({"Customer by id", "Select_Customer", "Stored Procedure"}, {source.Name, source.Value, source.Type})
+        Assert.Equal({"@Id", "2"}, {source.Parameters.Single().Name, source.Parameters.Single().Value})
+    End Sub
+
+    <Fact>
+    Public Sub InvalidSettingsOrLastProfileAreRefused()
+        SaveProfiles(TestProfile("Main"))
+        Using o As New Options(LoadConfig())
+            o.Show()
+            Dim shown = WithDialogs(Sub()
+                                        Follow(o.btnEditProfile)
+                                        o.txtServer.Text = "my db"
+                                        o.txtMasterRepositoryDirectory.Text = "Letters"
+                                        Raise(o.txtMasterRepositoryDirectory, "OnLostFocus", EventArgs.Empty)
+                                        o.btnSave.PerformClick()
+                                        Follow(o.btnDeleteProfile)
+                                    End Sub)
+            Assert.True(o.valMasterRepository.Visible)
+            Assert.Equal({"Incorrect Profile Settings Value", "Incorrect Connection Settings Value", "Incorrect Merge Field Settings Value", "An Error Occured"}, shown.Select(Function(f) f.Text))
+        End Using
+        Dim config As ConfigurationOptions = LoadConfig()
+        Assert.Equal("Main", config.DefaultProfile.Name)
+        Assert.Equal("localhost", config.DefaultProfile.ConnectionString.Server)
+    End Sub
+End Class
