@@ -106,9 +106,6 @@ Namespace DevExpress.XtraBars
         Public ReadOnly ItemLinks As New List(Of BarItem)
         Public Property Ribbon As Ribbon.RibbonControl
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
         End Sub
@@ -168,7 +165,6 @@ Namespace DevExpress.XtraBars.Ribbon
         Inherits MenuStrip
         Implements ISupportInitialize
         Public Property ApplicationButtonDropDownControl As Object
-        Public Property ApplicationButtonText As String = "File"
         Public Shadows ReadOnly Items As New List(Of BarItem)
         Public ReadOnly Pages As New List(Of RibbonPage)
         Public ReadOnly PageCategories As New List(Of RibbonPageCategory)
@@ -192,7 +188,7 @@ Namespace DevExpress.XtraBars.Ribbon
         Friend Sub Rebuild()
             MyBase.Items.Clear()
             Dim appMenu As ApplicationMenu = TryCast(ApplicationButtonDropDownControl, ApplicationMenu)
-            If appMenu IsNot Nothing Then MyBase.Items.Add(appMenu.CreateMenuItem(ApplicationButtonText))
+            If appMenu IsNot Nothing Then MyBase.Items.Add(appMenu.CreateMenuItem("File"))
             Dim visiblePages As New List(Of RibbonPage)(Pages)
             For Each c As RibbonPageCategory In PageCategories
                 c.Owner = Me
@@ -200,7 +196,7 @@ Namespace DevExpress.XtraBars.Ribbon
                 If c.Visible And c.Pages.Count = 0 Then MyBase.Items.Add(New ToolStripMenuItem(c.Text))
             Next
             For Each p As RibbonPage In visiblePages
-                If p.Visible Then MyBase.Items.Add(p.CreateMenuItem())
+                MyBase.Items.Add(p.CreateMenuItem())
             Next
         End Sub
     End Class
@@ -209,7 +205,6 @@ Namespace DevExpress.XtraBars.Ribbon
         Inherits Component
         Public Property Text As String
         Public Property Name As String
-        Public Property Visible As Boolean = True
         Public ReadOnly Groups As New List(Of RibbonPageGroup)
 
         Public Sub New()
@@ -234,13 +229,6 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property Text As String
         Public Property Name As String
         Public ReadOnly ItemLinks As New List(Of BarItem)
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal text As String)
-            Me.Text = text
-        End Sub
     End Class
 
     Public Class RibbonPageCategory
@@ -250,9 +238,6 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property Text As String
         Public Property Name As String
         Public ReadOnly Pages As New List(Of RibbonPage)
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal text As String)
             Me.Text = text
@@ -277,9 +262,6 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property RightPaneControlContainer As PopupControlContainer
         Public Property BottomPaneControlContainer As PopupControlContainer
         Public Property ShowRightPane As Boolean
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal container As IContainer)
             MyBase.New(container)

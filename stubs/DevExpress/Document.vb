@@ -6,22 +6,15 @@ Imports System.Text.RegularExpressions
 Namespace DevExpress.XtraRichEdit.API.Native
 
     Public Enum AutoFitBehaviorType
-        AutoFitToContents
         AutoFitToWindow
-        FixedColumnWidth
     End Enum
 
     Public Enum ParagraphLineSpacing
         [Single]
-        Sesquialteral
-        [Double]
     End Enum
 
     Public Enum ParagraphAlignment
         Left
-        Right
-        Center
-        Justify
     End Enum
 
     Public Enum TableBorderLineStyle
@@ -31,16 +24,10 @@ Namespace DevExpress.XtraRichEdit.API.Native
 
     Public Class MergeFieldName
         Public Property Name As String
-        Public Property DisplayName As String
 
         Public Sub New(ByVal name As String)
             Me.Name = name
-            DisplayName = name
         End Sub
-
-        Public Overrides Function ToString() As String
-            Return DisplayName
-        End Function
     End Class
 
     Public Class DocumentPosition

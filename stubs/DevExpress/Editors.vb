@@ -163,7 +163,7 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Private Sub UpdateDisplayText()
-            Dim e As New Controls.QueryDisplayTextEventArgs(EditValue, box.Text)
+            Dim e As New Controls.QueryDisplayTextEventArgs With {.DisplayText = box.Text}
             RaiseEvent QueryDisplayText(Me, e)
             box.Text = e.DisplayText
         End Sub
@@ -210,22 +210,13 @@ Namespace DevExpress.XtraEditors.Controls
     End Enum
 
     Public Class EditorButton
-        Public Property Kind As ButtonPredefines
-
         Public Sub New(ByVal kind As ButtonPredefines)
-            Me.Kind = kind
         End Sub
     End Class
 
     Public Class QueryDisplayTextEventArgs
         Inherits EventArgs
-        Public ReadOnly Property EditValue As Object
         Public Property DisplayText As String
-
-        Public Sub New(ByVal editValue As Object, ByVal displayText As String)
-            Me.EditValue = editValue
-            Me.DisplayText = displayText
-        End Sub
     End Class
 
     Public Delegate Sub QueryDisplayTextEventHandler(ByVal sender As Object, ByVal e As QueryDisplayTextEventArgs)

@@ -8,12 +8,7 @@ Namespace DevExpress.Office
     End Interface
 
     Public Class FileDialogFilter
-        Public ReadOnly Property Description As String
-        Public ReadOnly Property Extension As String
-
         Public Sub New(ByVal description As String, ByVal extension As String)
-            Me.Description = description
-            Me.Extension = extension
         End Sub
     End Class
 
@@ -37,7 +32,6 @@ End Namespace
 Namespace DevExpress.Office.Export
 
     Public Interface IExporterOptions
-        Property TargetUri As String
     End Interface
 
     Public Interface IExporter(Of TFormat, TResult)
@@ -70,7 +64,6 @@ Namespace DevExpress.XtraRichEdit
             Me.value = value
         End Sub
 
-        Public Shared ReadOnly Property Undefined As New DocumentFormat(0)
         Public Shared ReadOnly Property PlainText As New DocumentFormat(1)
         Public Shared ReadOnly Property Rtf As New DocumentFormat(2)
         Public Shared ReadOnly Property Html As New DocumentFormat(3)
@@ -101,7 +94,6 @@ Namespace DevExpress.XtraRichEdit.Export
 
     Public Class RtfDocumentExporterOptions
         Implements Office.Export.IExporterOptions
-        Public Property TargetUri As String Implements Office.Export.IExporterOptions.TargetUri
 
         Protected Overridable ReadOnly Property Format As DocumentFormat
             Get

@@ -117,10 +117,8 @@ Namespace DevExpress.XtraRichEdit
 
         Public Sub SaveDocument(ByVal fileName As String, ByVal format As DocumentFormat)
             If exporters.ContainsKey(format) Then
-                Dim options As IExporterOptions = exporters(format).SetupSaving()
-                options.TargetUri = fileName
                 Using stream As New FileStream(fileName, FileMode.Create)
-                    exporters(format).SaveDocument(model, stream, options)
+                    exporters(format).SaveDocument(model, stream, exporters(format).SetupSaving())
                 End Using
             ElseIf format.Equals(DocumentFormat.PlainText) Then
                 File.WriteAllText(fileName, Text)

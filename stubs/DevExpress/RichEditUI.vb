@@ -1,5 +1,5 @@
 ' Stand-in for the DevExpress rich text editor's ribbon pages, groups, bar items and forms.
-' Pages and groups carry their usual captions; the items that are only declared are empty.
+' Pages and contextual categories carry their usual captions; items that are only declared are empty.
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraBars.Ribbon
 Imports DevExpress.XtraEditors
