@@ -282,6 +282,9 @@ Partial Public Class Editor
                     If Profile.ID = Item.Tag Then
 
                         Config.CurrentProfile = Profile
+                        ' The merge source chosen belongs to the profile left, so none is active now.
+                        SelectedMergeFieldSource = ""
+                        RefreshMergeSourceItem.Enabled = False
 
                     End If
 

@@ -151,8 +151,7 @@ Public Class Options
             End If
 
             If chkMakeDefault.Checked Then
-                Dim SelectedProfile As Business.Profile = cmbProfile.SelectedItem
-                Config.DefaultProfile = SelectedProfile
+                Config.DefaultProfile = PreviousProfile
             End If
         End If
 
@@ -284,6 +283,7 @@ Public Class Options
 
     Private Sub UpdateSelectedMergeSource()
         Dim MergeSource As Business.MergeFieldSource = cmbMergeSources.SelectedItem
+        If IsNothing(MergeSource) Then Exit Sub
         MergeSource.Name = txtMergeName.Text
         MergeSource.Value = txtMergeSourceValue.Text
         MergeSource.Type = cmbSourceType.SelectedItem
@@ -307,7 +307,7 @@ Public Class Options
     End Sub
 
     Private Sub UpdateSelectedParameter()
-        If cmbSourceType.SelectedItem = "Stored Procedure" Then
+        If cmbSourceType.SelectedItem = "Stored Procedure" And Not IsNothing(cmbParameters.SelectedItem) Then
             Dim Parameter As Business.MergeFieldSource.Parameter = cmbParameters.SelectedItem
             Parameter.Name = txtParameterName.Text
             Parameter.Value = txtParameterDefaultValue.Text
@@ -808,6 +808,7 @@ Public Class Options
 
     Private Sub btnNewMergeSource_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles btnNewMergeSource.LinkClicked
         Try
+            UpdatePreviousMergeSource()
             Dim NewMergeSource As New Business.MergeFieldSource
             ' The default name counts the existing sources, so with 3 sources the new one is "New
             ' Merge Field Source 3".
@@ -850,6 +851,7 @@ Public Class Options
         Try
 
 
+            UpdatePreviousMergeSource()
             Dim SelectedMergeSource As Business.MergeFieldSource = cmbMergeSources.SelectedItem
             Dim NewParameter As New Business.MergeFieldSource.Parameter
             ' The default name counts the existing parameters, so the first one is "New Parameter

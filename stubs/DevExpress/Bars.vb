@@ -143,11 +143,23 @@ Namespace DevExpress.XtraBars
             Dim m As New ToolStripMenuItem(caption)
             m.DropDownItems.Add(New ToolStripMenuItem())
             AddHandler m.DropDownOpening, Sub()
-                                              m.DropDownItems.Clear()
+                                              Drop(m.DropDownItems)
                                               fill(m.DropDownItems)
                                           End Sub
             Return m
         End Function
+
+        ''' <summary>Disposes menu entries with their own menus, so that Mono's finalizer gets none of them.</summary>
+        Sub Drop(ByVal items As ToolStripItemCollection)
+            For Each item As ToolStripItem In items.Cast(Of ToolStripItem)().ToList()
+                Dim entry As ToolStripMenuItem = TryCast(item, ToolStripMenuItem)
+                If entry IsNot Nothing AndAlso entry.HasDropDownItems Then
+                    Drop(entry.DropDownItems)
+                    entry.DropDown.Dispose()
+                End If
+                item.Dispose()
+            Next
+        End Sub
 
         Sub Fill(ByVal items As ToolStripItemCollection, ByVal links As IEnumerable(Of BarItem))
             For Each i As BarItem In links
@@ -175,6 +187,7 @@ Namespace DevExpress.XtraBars.Ribbon
             For Each m As ToolStripMenuItem In MyBase.Items.OfType(Of ToolStripMenuItem)()
                 m.HideDropDown()
             Next
+            If disposing Then Menus.Drop(MyBase.Items)
             MyBase.Dispose(disposing)
         End Sub
 
@@ -186,8 +199,9 @@ Namespace DevExpress.XtraBars.Ribbon
         End Sub
 
         Friend Sub Rebuild()
-            MyBase.Items.Clear()
             Dim appMenu As ApplicationMenu = TryCast(ApplicationButtonDropDownControl, ApplicationMenu)
+            If appMenu IsNot Nothing Then MyBase.Items.Remove(appMenu.CreateMenuItem("File"))
+            Menus.Drop(MyBase.Items)
             If appMenu IsNot Nothing Then MyBase.Items.Add(appMenu.CreateMenuItem("File"))
             Dim visiblePages As New List(Of RibbonPage)(Pages)
             For Each c As RibbonPageCategory In PageCategories
@@ -267,8 +281,12 @@ Namespace DevExpress.XtraBars.Ribbon
             MyBase.New(container)
         End Sub
 
+        ''' <summary>The File menu, built once: Mono loses a hosted pane that is taken out of a menu and put back.</summary>
         Friend Overloads Function CreateMenuItem(ByVal caption As String) As ToolStripMenuItem
-            opened = Menus.DropDown(caption, AddressOf Fill)
+            If opened Is Nothing Then
+                opened = New ToolStripMenuItem(caption)
+                Fill(opened.DropDownItems)
+            End If
             Return opened
         End Function
 

@@ -154,12 +154,17 @@ Namespace DevExpress.XtraEditors
             AddHandler popup.Closed, Sub() UpdateDisplayText()
         End Sub
 
+        ''' <summary>The popup control is hosted once, and goes with this editor.</summary>
         Public Sub ShowPopup()
             Dim c As Control = Properties.PopupControl
-            popup.Items.Clear()
+            If popup.Items.Count = 0 Then popup.Items.Add(New ToolStripControlHost(c) With {.AutoSize = False, .Size = c.Size})
             c.Visible = True
-            popup.Items.Add(New ToolStripControlHost(c) With {.AutoSize = False, .Size = c.Size})
             popup.Show(Me, New Point(0, Height))
+        End Sub
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then popup.Dispose()
+            MyBase.Dispose(disposing)
         End Sub
 
         Private Sub UpdateDisplayText()

@@ -75,6 +75,11 @@ Namespace DevExpress.XtraRichEdit
             AddHandler ContextMenuStrip.Opening, AddressOf ContextMenuOpening
         End Sub
 
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then ContextMenuStrip.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
+
         Public Shadows Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
             If serviceType Is GetType(IDocumentImportManagerService) Or serviceType Is GetType(IDocumentExportManagerService) Then Return Me
             Return MyBase.GetService(serviceType)
@@ -93,8 +98,8 @@ Namespace DevExpress.XtraRichEdit
         Public Sub LoadDocument(ByVal fileName As String)
             Dim formats As New Dictionary(Of String, DocumentFormat) From {{".txt", DocumentFormat.PlainText}, {".htm", DocumentFormat.Html}, {".html", DocumentFormat.Html},
                 {".mht", DocumentFormat.Mht}, {".docx", DocumentFormat.OpenXml}, {".odt", DocumentFormat.OpenDocument}, {".xml", DocumentFormat.WordML}}
-            Dim format As DocumentFormat = DocumentFormat.Rtf
-            formats.TryGetValue(Path.GetExtension(fileName).ToLower(), format)
+            Dim format As DocumentFormat
+            If Not formats.TryGetValue(Path.GetExtension(fileName).ToLower(), format) Then format = DocumentFormat.Rtf
             LoadDocument(fileName, format)
         End Sub
 
@@ -267,7 +272,7 @@ Namespace DevExpress.XtraRichEdit
         Private Sub ContextMenuOpening(ByVal sender As Object, ByVal e As CancelEventArgs)
             Dim menu As New RichEditPopupMenu
             RaiseEvent PopupMenuShowing(Me, New PopupMenuShowingEventArgs(menu))
-            ContextMenuStrip.Items.Clear()
+            XtraBars.Menus.Drop(ContextMenuStrip.Items)
             For Each item As Utils.Menu.DXMenuItem In menu.Items
                 Dim clicked As Utils.Menu.DXMenuItem = item
                 ContextMenuStrip.Items.Add(item.Caption, Nothing, Sub() clicked.RaiseClick())

@@ -34,7 +34,7 @@ Namespace DevExpress.XtraRichEdit
                 Dim last As Integer = 0
                 For Each m As Match In FieldText.Matches(lines(i))
                     sb.Append(Escape(lines(i).Substring(last, m.Index - last)))
-                    Dim name As String = m.Groups(1).Value.Split(" "c)(1)
+                    Dim name As String = m.Groups(1).Value.Split(" "c, "\"c)(1)
                     sb.Append("{\field{\*\fldinst{" & Escape(m.Groups(1).Value) & "}}{\fldrslt{\u171\'ab" & Escape(name) & "\u187\'bb}}}")
                     last = m.Index + m.Length
                 Next

@@ -31,6 +31,25 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub FileMenuKeepsItsPanesOnEveryOpening()
+        SaveProfiles(TestProfile("Main"))
+        Using e As Editor = NewEditor()
+            For i As Integer = 1 To 2
+                Dim hosts = Menu(e, "File").OfType(Of ToolStripControlHost)().ToList()
+                Application.DoEvents()
+                Dim exitButton = hosts.SelectMany(Function(h) All(h.Control)).OfType(Of Button)().Single(Function(b) b.Text = "Exit")
+                Assert.True(exitButton.Visible)
+                Assert.All(hosts, Sub(h) Assert.Same(h.GetCurrentParent(), h.Control.Parent))
+                e.ApplicationMenu1.HidePopup()
+                Application.DoEvents()
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
+                Assert.DoesNotContain(hosts, Function(h) h.Control.IsDisposed)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OpenSaveAndPublishKeepTheMergeFields()
         Dim dir As String = NewFolder(), published As String = NewFolder()
         Dim letter As String = Path.Combine(dir, "letter.rtf")
@@ -104,6 +123,7 @@ Public Class EditorTests
                                           End Sub
             WithDialogs(Sub() e.NewFromTemplateButtonItem.PerformClick(), pick)
             Assert.Contains("{MERGEFIELD FirstName}", e.RichEditControl1.Text)
+            Assert.DoesNotContain("fldinst", e.RichEditControl1.Text)
             Assert.Equal("", e.RichEditControl1.Options.DocumentSaveOptions.CurrentFileName)
             Assert.False(e.PublishButtonItem.Enabled)
         End Using
@@ -225,6 +245,9 @@ Public Class EditorTests
             Assert.Equal("Total {MERGEFIELD Amount\@ ""dd/MM/yyyy""} due", r.Text)
             choose(FormatTypes.Currency1.Caption)
             Assert.Equal("Total {MERGEFIELD Amount\# ""$#,##0.00""} due", r.Text)
+            Dim letter As String = Path.Combine(NewFolder(), "total.rtf")
+            r.SaveDocument(letter, X1RtfDocumentFormat.Id)
+            Assert.Contains("{\fldrslt{\'abAmount\'bb}}", File.ReadAllText(letter))
 
             r.SelectionStart = 2
             r.ContextMenuStrip.Show(r, Point.Empty)
@@ -269,14 +292,20 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub SwitchingProfileListsItsMergeSources()
+    Public Sub SwitchingProfileListsItsMergeSourcesAndDropsTheChosenOne()
         Dim other As Profile = TestProfile("Other")
         other.MergeFieldSources.Add(New MergeFieldSource("Other's customers", "Customers", "View or Table"))
         SaveProfiles(TestProfile("Main"), other)
         Using e As Editor = NewEditor()
             Assert.Equal({"Big customers"}, Captions(Menu(e, "Mailings", "Merge Field Source")))
+            Menu(e, "Mailings", "Merge Field Source").OfType(Of ToolStripMenuItem)().Single().PerformClick()
             Menu(e, "File", "Profile").OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "Other").PerformClick()
             Assert.Equal({"Other's customers", "Big customers"}, Captions(Menu(e, "Mailings", "Merge Field Source")))
+            Assert.False(e.RefreshMergeSourceItem.Enabled)
+
+            e.RichEditControl1.Options.DocumentSaveOptions.CurrentFileName = Path.Combine(NewFolder(), "letter.rtf")
+            Assert.Empty(WithDialogs(Sub() e.SaveButtonItem.PerformClick()))
+            Assert.Equal("Form Letter Designer - Document Saved", e.StatusTextItem.Caption)
         End Using
     End Sub
 

@@ -20,12 +20,18 @@ Public Class OptionsTests
                                         o.txtDatabase.Text = "formletters"
                                         o.cmbTrustedConnection.SelectedItem = "Yes"
                                         Follow(o.btnNewMergeSource)
+                                        o.txtMergeName.Text = "Customers"
+                                        o.txtMergeSourceValue.Text = "Customers"
+                                        o.cmbSourceType.SelectedItem = "View or Table"
+                                        Follow(o.btnNewMergeSource)
                                         o.txtMergeName.Text = "Customer by id"
                                         o.txtMergeSourceValue.Text = "Select_Customer"
                                         o.cmbSourceType.SelectedItem = "Stored Procedure"
                                         Follow(o.btnNewMergeSourceParameter)
                                         o.txtParameterName.Text = "@Id"
                                         o.txtParameterDefaultValue.Text = "2"
+                                        Follow(o.btnNewMergeSourceParameter)
+                                        o.txtParameterName.Text = "@City"
                                         o.btnSave.PerformClick()
                                     End Sub)
             Assert.Empty(shown)
@@ -36,9 +42,43 @@ Public Class OptionsTests
         Assert.Equal({"Main", "Letters"}, config.Profiles.Cast(Of Profile)().Select(Function(p) p.Name))
         Assert.Equal("Letters", saved.Name)
         Assert.Equal("Data Source=localhost;Initial Catalog=formletters;Integrated Security=True", saved.ConnectionString.ConnectionStringValue)
-        Dim source As MergeFieldSource = saved.MergeFieldSources.Cast(Of MergeFieldSource)().Single()
+        Assert.Equal({"Customers", "Customer by id"}, saved.MergeFieldSources.Cast(Of MergeFieldSource)().Select(Function(m) m.Name))
+        Dim source As MergeFieldSource = saved.MergeFieldSources(1)
         Assert.Equal({"Customer by id", "Select_Customer", "Stored Procedure"}, {source.Name, source.Value, source.Type})
-        Assert.Equal({"@Id", "2"}, {source.Parameters.Single().Name, source.Parameters.Single().Value})
+        Assert.Equal({"@Id", "2", "@City"}, {source.Parameters(0).Name, source.Parameters(0).Value, source.Parameters(1).Name})
+    End Sub
+
+    <Fact>
+    Public Sub NothingSelectedIsNotWrittenBack()
+        Dim p As Profile = TestProfile("Main")
+        p.MergeFieldSources.Add(New MergeFieldSource("All customers", "Select_All", "Stored Procedure"))
+        SaveProfiles(p)
+        Using o As New Options(LoadConfig())
+            o.Show()
+            Dim shown = WithDialogs(Sub()
+                                        Follow(o.btnEditProfile)
+                                        o.btnSave.PerformClick()
+                                        o.cmbProfile.SelectedIndex = 0
+                                        o.cmbOutputPDF.SelectedItem = "Yes"
+                                        o.PopupOutputPDFPattern.ShowPopup()
+                                        CType(o.PopupContainerControl1.Parent, ToolStripDropDown).Close()
+                                    End Sub)
+            Assert.Empty(shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BrowsingToAnotherProfileKeepsTheDefault()
+        Dim other As Profile = TestProfile("Other")
+        other.MergeFieldSources.Add(New MergeFieldSource("Customers", "Customers", "View or Table"))
+        SaveProfiles(TestProfile("Main"), other)
+        Using o As New Options(LoadConfig())
+            o.Show()
+            o.cmbProfile.SelectedIndex = 2
+            Assert.False(o.chkMakeDefault.Checked)
+            Assert.Empty(WithDialogs(Sub() o.btnSave.PerformClick()))
+        End Using
+        Assert.Equal("Main", LoadConfig().DefaultProfile.Name)
     End Sub
 
     <Fact>
