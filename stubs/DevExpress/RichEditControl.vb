@@ -180,14 +180,17 @@ Namespace DevExpress.XtraRichEdit
                 Dim lines() As String = Text.Split(ControlChars.Lf)
                 Dim index As Integer = 0
                 AddHandler doc.PrintPage, Sub(sender As Object, e As PrintPageEventArgs)
-                                              Dim y As Single = e.MarginBounds.Top
+                                              ' Mono's printer Graphics draws in points whatever PageUnit says; margins come in hundredths of an inch.
+                                              e.Graphics.PageUnit = GraphicsUnit.Point
+                                              Dim bounds As RectangleF = RectangleF.FromLTRB(e.MarginBounds.Left * 0.72F, e.MarginBounds.Top * 0.72F, e.MarginBounds.Right * 0.72F, e.MarginBounds.Bottom * 0.72F)
+                                              Dim y As Single = bounds.Top
                                               Do While index < lines.Length
-                                                  Dim size As SizeF = e.Graphics.MeasureString(lines(index), Font, e.MarginBounds.Width)
-                                                  If y + size.Height > e.MarginBounds.Bottom And y > e.MarginBounds.Top Then Exit Do
+                                                  Dim size As SizeF = e.Graphics.MeasureString(lines(index), Font, bounds.Width)
+                                                  If y + size.Height > bounds.Bottom And y > bounds.Top Then Exit Do
                                                   If lines(index) = RtfWriter.Rule Then
-                                                      e.Graphics.DrawLine(Pens.Black, e.MarginBounds.Left, y + size.Height / 2, e.MarginBounds.Right, y + size.Height / 2)
+                                                      e.Graphics.DrawLine(Pens.Black, bounds.Left, y + size.Height / 2, bounds.Right, y + size.Height / 2)
                                                   Else
-                                                      e.Graphics.DrawString(lines(index), Font, Brushes.Black, New RectangleF(e.MarginBounds.Left, y, e.MarginBounds.Width, size.Height))
+                                                      e.Graphics.DrawString(lines(index), Font, Brushes.Black, New RectangleF(bounds.Left, y, bounds.Width, 0))
                                                   End If
                                                   y += size.Height
                                                   index += 1
