@@ -17,11 +17,11 @@ Public Class Profile
     Public MergeFieldSources As New ArrayList
     Public AdHocSources As New ArrayList
     Public Property OutputPDF As Boolean
-    Public Property OutputPDFPattern As String
-    Public Property OutputPDFDirectory As String
-    Public Property MasterRepositoryLocation As String
-    Public Property PublishRepositoryLocation As String
-    Public Property TemplateDirectory As String
+    Public Property OutputPDFPattern As String = ""
+    Public Property OutputPDFDirectory As String = ""
+    Public Property MasterRepositoryLocation As String = ""
+    Public Property PublishRepositoryLocation As String = ""
+    Public Property TemplateDirectory As String = ""
 
 #End Region
 
@@ -129,7 +129,7 @@ Public Class Profile
 
         time = String.Format("{0}.{1}.{2}", Hour(Now), Minute(Now), Second(Now))
         date1 = Date.Now.ToString("yyyy.MM.dd")
-        Dim RegexObj As New Regex("(\\|\/||\:|\?|\""|\*|\<|\>)")
+        Dim RegexObj As New Regex("(\\|\/|\||\:|\?|\""|\*|\<|\>)")
 
         PDFOutputName = OutputPDFPattern
         PDFOutputName = PDFOutputName.Replace("<name>", "{0}")
@@ -138,7 +138,7 @@ Public Class Profile
         PDFOutputName = PDFOutputName.Replace("<time>", "{3}")
 
         OriginalName = String.Format(PDFOutputName, OriginalName, rnd.Next(), date1, time)
-        PDFOutputName = RegexObj.Replace(PDFOutputName, "")
+        OriginalName = RegexObj.Replace(OriginalName, "")
 
         Return String.Format("{0}\{1}.pdf", OutputPDFDirectory, OriginalName)
     End Function

@@ -69,7 +69,9 @@ Public Class UserInputPrompt
                             End Sub
         inputForm.Controls.Add(b)
 
-        Return inputForm.ShowDialog()
+        Dim Result As DialogResult = inputForm.ShowDialog()
+        inputForm.Dispose()
+        Return Result
     End Function
 
 End Class

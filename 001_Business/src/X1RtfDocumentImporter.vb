@@ -33,8 +33,7 @@ Public Class X1RtfDocumentImporter
 
     Public Function LoadDocument(ByVal documentModel As IDocumentModel, ByVal stream As Stream, ByVal options As IImporterOptions) As Boolean Implements IImporter(Of DocumentFormat, Boolean).LoadDocument
         Dim docXML As String
-        ' Reads the file named by options.SourceUri; the stream argument is never read.
-        Using sr As New StreamReader(options.SourceUri)
+        Using sr As New StreamReader(stream)
             docXML = sr.ReadToEnd()
         End Using
         docXML = FormatInputText(docXML)

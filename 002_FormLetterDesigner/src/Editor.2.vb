@@ -107,12 +107,12 @@ Partial Public Class Editor
 
     ''' <summary>
     ''' The rule is a one-cell table whose style draws only a top border. The styles must exist
-    ''' before the name lookup below, so CreateTableStyles runs first.
+    ''' before the name lookup below, so CreateTableStyles runs first unless an earlier rule made them.
     ''' </summary>
     Private Sub AddHorizontalRule_ItemClick(sender As Object, e As ItemClickEventArgs) Handles AddHorizontalLine.ItemClick
         Dim position As DocumentPosition = RichEditControl1.Document.CaretPosition
         Dim subDoc As SubDocument = position.BeginUpdateDocument()
-        CreateTableStyles()
+        If IsNothing(RichEditControl1.Document.TableStyles("HorizontalLineTable")) Then CreateTableStyles()
         ' One row and one column fitted to the window make the line span the full text width.
         Dim table As Table = subDoc.Tables.Add(position, 1, 1, AutoFitBehaviorType.AutoFitToWindow)
         Try
@@ -171,8 +171,9 @@ Partial Public Class Editor
         Try
             ' If the mail-merge data source is not a DataTable, the cast throws and the error
             ' message is shown instead.
-            Dim InsertMergeSourceDialog As New CustomDialogs.InsertMergeSource(e.ControllerParameters, CType(RichEditControl1.Options.MailMerge.DataSource, System.Data.DataTable))
-            e.DialogResult = InsertMergeSourceDialog.ShowDialog()
+            Using InsertMergeSourceDialog As New CustomDialogs.InsertMergeSource(e.ControllerParameters, CType(RichEditControl1.Options.MailMerge.DataSource, System.Data.DataTable))
+                e.DialogResult = InsertMergeSourceDialog.ShowDialog()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message, "An Error Occured", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

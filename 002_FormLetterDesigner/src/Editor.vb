@@ -170,7 +170,7 @@ Partial Public Class Editor
             ' The settings file to delete is read from the inner exception's Filename, not the
             ' outer exception.
             Dim filename As String = CType(ex.InnerException, ConfigurationException).Filename
-            If MessageBox.Show("<ProgramName> has detected that your user settings file has become corrupted. This may be due to a crash or improper exiting of the program. <ProgramName> must reset your user settings in order to continue." + "\n\n" + "Click Yes to reset your user settings and continue." + "\n\n" + "Click No if you wish to attempt manual repair or to rescue information before proceeding.", "Corrupt user settings", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.Yes Then
+            If MessageBox.Show("<ProgramName> has detected that your user settings file has become corrupted. This may be due to a crash or improper exiting of the program. <ProgramName> must reset your user settings in order to continue." + vbCrLf + vbCrLf + "Click Yes to reset your user settings and continue." + vbCrLf + vbCrLf + "Click No if you wish to attempt manual repair or to rescue information before proceeding.", "Corrupt user settings", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.Yes Then
                 ' Yes deletes the user settings file and reloads so the defaults apply.
                 File.Delete(filename)
                 My.MySettings.Default.Reload()

@@ -153,6 +153,8 @@ Public Class Options
             If chkMakeDefault.Checked Then
                 Config.DefaultProfile = PreviousProfile
             End If
+
+            UpdatePreviousMergeSource()
         End If
 
 
@@ -248,7 +250,6 @@ Public Class Options
         If cmbMergeSources_PreviousItem <> -1 Then
             If txtMergeName.Text = "" Then
                 ' Moving the selection back keeps the user on the source that is missing values.
-                ' It also raises SelectedIndexChanged again.
                 cmbMergeSources.SelectedIndex = cmbMergeSources_PreviousItem
                 MessageBox.Show("You must enter a name for the merge source before it is saved.", "Invalid Value for Merge Source Descriptive Name", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
@@ -291,8 +292,8 @@ Public Class Options
 
     End Sub
     Private Sub UpdatePreviousParameter(ByVal MergeSource As Business.MergeFieldSource)
-        ' Parameters are written back only for stored procedure sources.
-        If MergeSource.Type = "Stored Procedure" Then
+        ' Parameters are written back only when the form shows a stored procedure source.
+        If cmbSourceType.SelectedItem = "Stored Procedure" Then
             If cmbParameters_PreviousItem <> -1 Then
                 Dim PreviousParameter As Business.MergeFieldSource.Parameter = cmbParameters.Items(cmbParameters_PreviousItem)
                 PreviousParameter.Name = txtParameterName.Text
@@ -503,6 +504,8 @@ Public Class Options
         ' The values on the form belong to the previously selected profile, so they are written
         ' back before the fields are overwritten with the new selection.
         Try
+            ' Removing the selected item leaves nothing selected, and nothing to load.
+            If cmbProfile.SelectedIndex = -1 Then Exit Sub
             'Set Previous Profile Settings
             UpdatePreviousProfile()
             'Set Current Selected Settings
@@ -581,10 +584,10 @@ Public Class Options
                 Throw New Exception("Cannot Delete Profile, you must have at least one Profile")
             Else
                 If MessageBox.Show("Are you Sure You Want To Delete This Connection?", "Are You Sure?", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.OK Then
-                    ' When the default profile is deleted, the last listed profile becomes the
-                    ' default.
-                    If Config.DefaultProfile.ID = CType(cmbProfile.SelectedItem, Business.Profile).ID Then
-                        Config.DefaultProfile = cmbProfile.Items(cmbProfile.Items.Count - 1)
+                    ' When the default profile is deleted, or there is none, the last listed of the
+                    ' remaining profiles becomes the default.
+                    If IsNothing(Config.DefaultProfile) OrElse Config.DefaultProfile.ID = CType(cmbProfile.SelectedItem, Business.Profile).ID Then
+                        Config.DefaultProfile = cmbProfile.Items(IIf(cmbProfile.SelectedIndex = cmbProfile.Items.Count - 1, cmbProfile.Items.Count - 2, cmbProfile.Items.Count - 1))
                     End If
 
                     Config.Profiles.Remove(cmbProfile.SelectedItem)
@@ -716,12 +719,12 @@ Public Class Options
     End Sub
 
     ''' <summary>
-    ''' Shows the pattern typed in the popup as the editor's text. It writes the whole form into the
-    ''' selected profile each time the text is queried.
+    ''' Shows the pattern typed in the popup as the editor's text, and writes it into the selected
+    ''' profile each time the text is queried.
     ''' </summary>
     Private Sub PopupOutputPDFPattern_QueryDisplayText(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.QueryDisplayTextEventArgs) Handles PopupOutputPDFPattern.QueryDisplayText
         e.DisplayText = txtOutputPDFPattern.Text
-        UpdateSelectedProfile()
+        cmbProfile.SelectedItem.OutputPDFPattern = txtOutputPDFPattern.Text
     End Sub
 
     Private Sub NameLinkLabel_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles NameLinkLabel.LinkClicked
@@ -744,6 +747,9 @@ Public Class Options
 
     Private Sub cmbMergeSources_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMergeSources.SelectedIndexChanged
         Try
+            ' Nothing to load when the selected item was removed, or when ValidatePreviousMergeSource
+            ' moved the selection back to the shown source.
+            If cmbMergeSources.SelectedIndex = -1 Or cmbMergeSources.SelectedIndex = cmbMergeSources_PreviousItem Then Exit Sub
             If ValidatePreviousMergeSource() Then
                 UpdatePreviousMergeSource()
 
@@ -789,6 +795,8 @@ Public Class Options
 
     Private Sub cmbParameters_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbParameters.SelectedIndexChanged
         Try
+            ' Removing the selected item leaves nothing selected, and nothing to load.
+            If cmbParameters.SelectedIndex = -1 Then Exit Sub
             Dim SelectedMergeSource As Business.MergeFieldSource = cmbMergeSources.SelectedItem
             ' The parameter is read by position in the source's list. This relies on cmbParameters
             ' holding the same items in the same order, as Populate_cmbParameters fills it.

@@ -66,5 +66,7 @@ Public Class BusinessTests
         p.OutputPDFDirectory = "\\srv\pdf"
         p.OutputPDFPattern = "<name>_<date>"
         Assert.Equal("\\srv\pdf\Letter_" & Now.ToString("yyyy.MM.dd") & ".pdf", p.GetOutputPDFFilePath("\\srv\drafts\Letter.rtf"))
+        p.OutputPDFPattern = "<name>: <date>?"
+        Assert.Equal("\\srv\pdf\Letter " & Now.ToString("yyyy.MM.dd") & ".pdf", p.GetOutputPDFFilePath("\\srv\drafts\Letter.rtf"))
     End Sub
 End Class

@@ -288,6 +288,9 @@ Public Class EditorTests
             Assert.DoesNotContain("\clbrdrb", rtf)
             e.RichEditControl1.LoadDocument(letter, X1RtfDocumentFormat.Id)
             Assert.Single(e.RichEditControl1.Document.Tables)
+            e.AddHorizontalLine.PerformClick()
+            e.AddHorizontalLine.PerformClick()
+            Assert.Equal(2, e.RichEditControl1.Document.TableStyles.Count)
         End Using
     End Sub
 

@@ -82,6 +82,63 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
+    Public Sub DeletingAParameterASourceAndTheDefaultProfile()
+        Dim main As Profile = TestProfile("Main")
+        Dim source As New MergeFieldSource("Customer by id", "Select_Customer", "Stored Procedure")
+        source.Parameters.Add(New MergeFieldSource.Parameter With {.Name = "@Id"})
+        source.Parameters.Add(New MergeFieldSource.Parameter With {.Name = "@City"})
+        main.MergeFieldSources.Add(source)
+        main.MergeFieldSources.Add(New MergeFieldSource("Orders", "Orders", "View or Table"))
+        SaveProfiles(main, TestProfile("Other"))
+        Dim config As ConfigurationOptions = LoadConfig()
+        config.DefaultProfile = config.Profiles(1)
+        Using o As New Options(config)
+            o.Show()
+            Dim shown = WithDialogs(Sub()
+                                        o.cmbProfile.SelectedIndex = 1
+                                        Follow(o.btnEditProfile)
+                                        Follow(o.btnDeleteMergeSourceParameter)
+                                        Assert.Equal("@City", o.txtParameterName.Text)
+                                        Follow(o.btnDeleteMergeSource)
+                                        Assert.Equal("Orders", o.txtMergeName.Text)
+                                        o.cmbProfile.SelectedIndex = 2
+                                        Follow(o.btnDeleteProfile)
+                                    End Sub, Click("OK"))
+            Assert.Equal({"Are You Sure?"}, shown.Select(Function(f) f.Text))
+        End Using
+        Dim kept As Profile = config.Profiles.Cast(Of Profile)().Single()
+        Assert.Equal({"Main", "Orders"}, {kept.Name, kept.MergeFieldSources.Cast(Of MergeFieldSource)().Single().Name})
+        Assert.Same(kept, config.DefaultProfile)
+    End Sub
+
+    <Fact>
+    Public Sub EditsAreKeptOnMovingToAnotherParameterOrProfile()
+        Dim main As Profile = TestProfile("Main")
+        Dim source As New MergeFieldSource("Customers", "Customers", "View or Table")
+        source.Parameters.Add(New MergeFieldSource.Parameter With {.Name = "@Id", .Value = "1"})
+        source.Parameters.Add(New MergeFieldSource.Parameter With {.Name = "@City"})
+        main.MergeFieldSources.Add(source)
+        Dim other As Profile = TestProfile("Other")
+        other.MergeFieldSources.Add(New MergeFieldSource("Orders", "Orders", "View or Table"))
+        SaveProfiles(main, other)
+        Using o As New Options(LoadConfig())
+            o.Show()
+            Dim shown = WithDialogs(Sub()
+                                        Follow(o.btnEditProfile)
+                                        o.cmbSourceType.SelectedItem = "Stored Procedure"
+                                        o.txtParameterDefaultValue.Text = "5"
+                                        o.cmbParameters.SelectedIndex = 1
+                                        o.txtMergeName.Text = "Customer by id"
+                                        o.cmbProfile.SelectedIndex = 2
+                                        o.btnSave.PerformClick()
+                                    End Sub)
+            Assert.Empty(shown)
+        End Using
+        Dim saved As MergeFieldSource = CType(LoadConfig().Profiles(0), Profile).MergeFieldSources(0)
+        Assert.Equal({"Customer by id", "Stored Procedure", "5"}, {saved.Name, saved.Type, saved.Parameters(0).Value})
+    End Sub
+
+    <Fact>
     Public Sub InvalidSettingsOrLastProfileAreRefused()
         SaveProfiles(TestProfile("Main"))
         Using o As New Options(LoadConfig())

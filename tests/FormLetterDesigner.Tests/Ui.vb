@@ -109,7 +109,7 @@ Friend Module Ui
     End Function
 
     Friend Function TestProfile(ByVal name As String) As Profile
-        Dim p As New Profile(name) With {.MasterRepositoryLocation = "", .PublishRepositoryLocation = "", .TemplateDirectory = "", .OutputPDFDirectory = "", .OutputPDFPattern = ""}
+        Dim p As New Profile(name)
         p.ConnectionString.Server = "localhost"
         p.ConnectionString.Database = "formletters"
         p.ConnectionString.TrustedConnection = True
