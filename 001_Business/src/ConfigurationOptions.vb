@@ -56,13 +56,7 @@ Public Class ConfigurationOptions
         End If
 
         If Profiles.Count = 0 Then
-            Dim p As New Profile("")
-            p.OutputPDFDirectory = ""
-            p.OutputPDFPattern = ""
-            p.MasterRepositoryLocation = ""
-            p.PublishRepositoryLocation = ""
-            p.TemplateDirectory = ""
-            Profiles.Add(p)
+            Profiles.Add(New Profile(""))
         End If
 
         ' The saved default, or the first profile when no ID matches.
