@@ -73,10 +73,9 @@ Partial Public Class Editor
                         ' only the file name.
                         MenuButtonLabel.Tag = fi.FullName
 
-                        Dim MenuButton As AppMenuFileLabel = MenuButtonLabel
-                        AddHandler MenuButton.LabelClick, AddressOf MenuItem_LabelClick
+                        AddHandler MenuButtonLabel.LabelClick, AddressOf MenuItem_LabelClick
 
-                        pcAppMenuFileLabels.Controls.Add(MenuButton)
+                        pcAppMenuFileLabels.Controls.Add(MenuButtonLabel)
 
                     End If
 
@@ -99,9 +98,8 @@ Partial Public Class Editor
                 NewButton.Tag = NewProfile.ID
                 NewButton.Glyph = My.Resources.gear
 
-                Dim menuButton As DevExpress.XtraBars.BarButtonItem = NewButton
-                AddHandler menuButton.ItemClick, AddressOf CurrentProfileMenuItem_LabelClick
-                pmCurrentProfile.AddItem(menuButton)
+                AddHandler NewButton.ItemClick, AddressOf CurrentProfileMenuItem_LabelClick
+                pmCurrentProfile.AddItem(NewButton)
 
             Next
 
@@ -131,7 +129,7 @@ Partial Public Class Editor
                 SelectedMergeFieldSource = mergeSet.ID
                 RefreshMergeSourceItem.Enabled = True
                 RichEditControl1.Options.MailMerge.DataSource = data.DataSource
-                StatusTextItem.Caption = String.Format("Form Letter Designer - Using {0} as Merge Field Source", CType(mergeSet, MergeFieldSource).Name)
+                StatusTextItem.Caption = String.Format("Form Letter Designer - Using {0} as Merge Field Source", mergeSet.Name)
 
             End If
 
@@ -182,7 +180,7 @@ Partial Public Class Editor
         End Try
     End Sub
 
-#Region "Ribbon Ribbon"
+#Region "Ribbon"
 #Region "Initialization"
 
     Public Sub New()
