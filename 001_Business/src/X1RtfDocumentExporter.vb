@@ -59,10 +59,10 @@ Public Class X1RtfDocumentExporter
       Dim FieldReplacement As String = "$1\'ab$3\'bb$5"
       ' Puts a CR before each field and a CR LF after it.
       Dim EmptyRegEx As New Regex("(\{\\field\{\\\*\\fldinst\{.*?\}\}\{\\fldrslt\{.*?\}\}\})")
-      Dim EmptyReplacement As String = String.Format("{0}$1{0}{1}", Chr(13), Chr(10))
+      Dim EmptyReplacement As String = String.Format("{0}$1{0}{1}", vbCr, vbLf)
 
       Dim SpaceParagraphsRegEx As New Regex("(;\})")
-      Dim SpaceRepalcement As String = String.Format("$1{0}{1}", Chr(13), Chr(10))
+      Dim SpaceRepalcement As String = String.Format("$1{0}{1}", vbCr, vbLf)
 
       Dim Str As String
       ' Line breaks go in first. The .*? patterns do not cross line breaks, so a field containing

@@ -895,10 +895,10 @@ Public Class Options
 
 
     Private Sub Textboxes_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtServer.KeyPress, txtInstance.KeyPress, txtDatabase.KeyPress, txtMergeSourceValue.KeyPress
-        ' Backspace, character 8, is let through so text can still be deleted. Any other typed
+        ' Backspace is let through so text can still be deleted. Any other typed
         ' character outside the IsValid set is dropped. Only typed characters are filtered here,
         ' so the save checks call IsValid again.
-        If e.KeyChar = Chr(8) Then
+        If e.KeyChar = ControlChars.Back Then
             e.Handled = False
         ElseIf "0123456789abcdefghijklmnopqrstuvwxyz()._-".IndexOf(Char.ToLower(e.KeyChar)) = -1 Then
             e.Handled = True

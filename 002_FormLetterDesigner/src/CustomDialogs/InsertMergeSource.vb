@@ -29,7 +29,7 @@ Public Class InsertMergeSource
 
         If Char.IsLetterOrDigit(e.KeyChar) OrElse Char.IsPunctuation(e.KeyChar) Then
             SearchString = Search.Text + e.KeyChar
-        ElseIf (e.KeyChar = ChrW(8) And Search.Text.Length > 0) Then
+        ElseIf (e.KeyChar = ControlChars.Back And Search.Text.Length > 0) Then
             SearchString = Search.Text.Substring(0, Search.Text.Length - 1)
         End If
 
