@@ -22,15 +22,14 @@ Public Class Options
     ''' this check as well. For example "Letters_DB" passes, while "db01\sql" and "my db" fail. The
     ''' character list must match Textboxes_KeyPress.
     ''' </summary>
-    Private Shared Function IsValid(ByVal Name As String)
+    Private Shared Function IsValid(ByVal Name As String) As Boolean
         'If you do not find the character in your "good list", return false
 
         Dim IsGoodCharacter As Boolean = False
         Dim nextLetter As Char
-        ' Lower-casing lets upper-case letters match the lower-case list.
-        Dim temp As String = Name.ToLower
         Dim letter As Char
-        For Each letter In temp
+        ' Lower-casing lets upper-case letters match the lower-case list.
+        For Each letter In Name.ToLower
             For Each nextLetter In "0123456789abcdefghijklmnopqrstuvwxyz()._-"
                 If letter = nextLetter Then
                     IsGoodCharacter = True
@@ -58,9 +57,8 @@ Public Class Options
         Const PATTERN As String = "^(([a-zA-Z]\:)|(\\))(\\{1}|((\\{1})[^\\]([^/:*?<>""|]*))+)$"
 
         Dim match As New Text.RegularExpressions.Regex(PATTERN)
-        Dim status As Boolean = match.IsMatch(Path)
 
-        Return status
+        Return match.IsMatch(Path)
     End Function
 
     Private Sub SetDefaultValue_cmbProfile()

@@ -25,7 +25,7 @@ Public Class InsertMergeSource
     ''' plus "m", the search is "Nam". Backspace drops the last character, and other keys keep the
     ''' previous search.
     ''' </summary>
-    Private Sub Search_KeyDown(sender As Object, e As KeyPressEventArgs) Handles Search.KeyPress
+    Private Sub Search_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Search.KeyPress
 
         If Char.IsLetterOrDigit(e.KeyChar) OrElse Char.IsPunctuation(e.KeyChar) Then
             SearchString = Search.Text + e.KeyChar
@@ -38,7 +38,7 @@ Public Class InsertMergeSource
             FilteredList.Add(New DevExpress.XtraRichEdit.API.Native.MergeFieldName(c.ColumnName))
         Next
         FilteredList.Sort(AddressOf SortElements)
-        FilteredList = FilteredList.FindAll(AddressOf RemoveElements)
+        FilteredList = FilteredList.FindAll(AddressOf MatchesSearch)
         ' An empty result disables the list.
         lbMergeFields.Enabled = Not (FilteredList.Count = 0)
         lbMergeFields.DataSource = FilteredList
@@ -57,7 +57,7 @@ Public Class InsertMergeSource
         Return 0
     End Function
 
-    Private Function RemoveElements(ByVal MergeField As DevExpress.XtraRichEdit.API.Native.MergeFieldName) As Boolean
+    Private Function MatchesSearch(ByVal MergeField As DevExpress.XtraRichEdit.API.Native.MergeFieldName) As Boolean
         ' Case-insensitive prefix match, so "add" matches "Address".
         Return MergeField.Name.ToLower.StartsWith(SearchString.ToLower())
     End Function
