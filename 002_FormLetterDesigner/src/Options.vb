@@ -893,9 +893,9 @@ Public Class Options
 
 
     Private Sub Textboxes_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtServer.KeyPress, txtInstance.KeyPress, txtDatabase.KeyPress, txtMergeSourceValue.KeyPress
-        ' Backspace is let through so text can still be deleted. Any other typed
-        ' character outside the IsValid set is dropped. Only typed characters are filtered here,
-        ' so the save checks call IsValid again.
+        ' Backspace is let through so text can still be deleted. Any other typed character outside
+        ' the IsValid set is dropped. Only typed characters are filtered here, so the save checks
+        ' call IsValid again.
         If e.KeyChar = ControlChars.Back Then
             e.Handled = False
         ElseIf "0123456789abcdefghijklmnopqrstuvwxyz()._-".IndexOf(Char.ToLower(e.KeyChar)) = -1 Then
